@@ -191,6 +191,7 @@ Public Class ADViewLog
 
         With Me.DataGridView1
             .ReadOnly = True
+            .AllowUserToAddRows = False
             .AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.DisplayedCellsExceptHeaders
             .ColumnHeadersBorderStyle = DataGridViewHeaderBorderStyle.Single
             .CellBorderStyle = DataGridViewCellBorderStyle.Single
