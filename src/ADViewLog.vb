@@ -234,6 +234,7 @@ Public Class ADViewLog
         With prvw
             .WebBrowser1.DocumentText = strBody.ToString()
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
     Private Function ConvertToHtmlFile(ByVal myTable As DataTable) As String
@@ -259,7 +260,7 @@ Public Class ADViewLog
         sb.Append("<br />")
         sb.Append("<center><h1>" & sCompName & "</center></h1>")
         sb.Append("<center><h3>User Audit Log</center></h3>")
-        sb.Append("<center><h3>For the Period : " & Format(datefm.Value, "dd-MMM-yyyy") & " - " & Format(dateto.Value, "dd-MMM-yyyy") & "</center></h3>")
+        sb.Append("<center><h3>For the Period : " & Format(mdatefm, "dd-MMM-yyyy") & " - " & Format(mdateto, "dd-MMM-yyyy") & "</center></h3>")
         sb.Append("<br />")
         sb.Append("<p class='ex1'>")
         sb.Append("<table width='100%' align='center' border='1px' cellpadding='5' cellspacing='0' ")
@@ -293,11 +294,11 @@ Public Class ADViewLog
                 If collist.Contains(myTable.Columns(j).ColumnName.ToUpper) Then
                     If colalign.Contains(myTable.Columns(j).ColumnName.ToUpper) Then
                         sb.Append("<td align='right' valign='top' style='border: solid 1px blue;'>")
-                        sb.Append(myTable.Rows(i)(j))
+                        sb.Append(System.Net.WebUtility.HtmlEncode(myTable.Rows(i)(j).ToString()))
                         sb.Append("</td>")
                     Else
                         sb.Append("<td align='left' valign='top' style='border: solid 1px blue;'>")
-                        sb.Append(myTable.Rows(i)(j))
+                        sb.Append(System.Net.WebUtility.HtmlEncode(myTable.Rows(i)(j).ToString()))
                         sb.Append("</td>")
                     End If
                 End If

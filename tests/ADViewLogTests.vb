@@ -83,6 +83,9 @@ Public Class ADViewLogTests
             Dim table As DataTable = CType(form.DataGridView1.DataSource, DataView).Table.Copy()
             table.Columns.Add("Secret").DefaultValue = "hidden"
             table.Rows(0)("Secret") = "hidden"
+            table.Rows(0)("Narration") = "<b>A & B</b>"
+            form.datefm.Value = #1/1/2025#
+            form.dateto.Value = #1/31/2025#
             Dim html As String = GetType(ADVIEWLOG.ADViewLog).GetMethod("ConvertToHtmlFile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {table})
             Assert.Contains("<h1>Acme<", html)
             Assert.Contains("<h3>User Audit Log<", html)
@@ -90,6 +93,8 @@ Public Class ADViewLogTests
             Assert.Contains("<td align='center' valign='top' style='border: solid 1px blue;'>SNO</td>", html)
             Assert.Contains("<tr align='left' valign='top'><td align='right' valign='top' style='border: solid 1px blue;'>1</td>", html)
             Assert.Contains("<td align='left' valign='top' style='border: solid 1px blue;'>Line</td><td align='right' valign='top' style='border: solid 1px blue;'>100.50</td>", html)
+            Assert.Contains(">&lt;b&gt;A &amp; B&lt;/b&gt;<", html)
+            Assert.DoesNotContain("<b>", html)
             Assert.DoesNotContain("Secret", html)
             Assert.DoesNotContain("hidden", html)
         End Using
