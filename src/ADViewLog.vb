@@ -33,7 +33,7 @@ Public Class ADViewLog
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
-    Private Sub GLTranlist_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub ADViewLog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim Version As String = ""
         Dim Filename As String = Me.GetType.Assembly.GetName.Name
         Filename &= ".dll"
@@ -207,7 +207,7 @@ Public Class ADViewLog
         cmdhtmlprvw.Enabled = DataGridView1.Rows.Count > 0
 
     End Sub
-    Private Sub GLTranlist_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub ADViewLog_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Disposed
         Me.Cursor = Cursors.Default
     End Sub
 
