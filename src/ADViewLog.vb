@@ -17,7 +17,7 @@ Public Class ADViewLog
             Case Keys.Enter
                 ' Enter moves focus like Tab in text boxes, combo boxes and date pickers. Other
                 ' controls, such as the Show button and the grid, get the normal Enter.
-                Select Case (Me.ActiveControl.GetType().Name.Trim().ToString.ToUpper)
+                Select Case (Me.ActiveControl.GetType().Name.Trim().ToUpper)
                     Case "TextBox".ToUpper
                         System.Windows.Forms.SendKeys.Send("{tab}")
                         Return True
@@ -180,7 +180,6 @@ Public Class ADViewLog
         End If
         mQuery &= "order by a.vochdate,a.vochtype,a.vochno,b.tranno "
 
-        dtTable = New DataTable("RptTable")
         dtTable = GetDataSeq(dsnCompType, dsnCompStr, mQuery)
         With Me.DataGridView1.ColumnHeadersDefaultCellStyle
             .BackColor = Color.Navy
@@ -226,21 +225,17 @@ Public Class ADViewLog
 
     Private Sub cmdhtmlprvw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdhtmlprvw.Click
         Me.Cursor = Cursors.Default
-        Dim strBody As String = ""
-        strBody = ConvertToHtmlFile(dtTable)
+        Dim strBody As String = ConvertToHtmlFile(dtTable)
 
         Me.Cursor = Cursors.Default
         Dim prvw As New ShowHTMLRpt
         With prvw
-            .WebBrowser1.DocumentText = strBody.ToString()
+            .WebBrowser1.DocumentText = strBody
             .ShowDialog()
             .Dispose()
         End With
     End Sub
     Private Function ConvertToHtmlFile(ByVal myTable As DataTable) As String
-
-        Dim strHTML As String = ""
-
 
         ' StringBuilder object to write datatable as html file.
         Dim sb As New StringBuilder
@@ -266,13 +261,11 @@ Public Class ADViewLog
         sb.Append("<table width='100%' align='center' border='1px' cellpadding='5' cellspacing='0' ")
         sb.Append("style='border: solid 1px Silver; font-size: x-small;'>")
         Rem collist can be modifed for hide nit show of the dbfields
-        Dim collist As String = ""
         ' A column appears only if its upper-cased name is found in this list. Header and body use
         ' the same test, so cells stay under their headings.
-        collist = "ROWID,SNO,DOCDATE,VTYPE,DOCNUMBER,ENTEREDBY,ENTEREDDATE,UPDATEBY,UPDATEDATE,CANCELLEDBY,CANCELLEDDATE,LINEN,CODE,DESCRIPTION,NARRATION,AMOUNT,DRCR"
-        Dim colalign As String = ""
+        Dim collist As String = "ROWID,SNO,DOCDATE,VTYPE,DOCNUMBER,ENTEREDBY,ENTEREDDATE,UPDATEBY,UPDATEDATE,CANCELLEDBY,CANCELLEDDATE,LINEN,CODE,DESCRIPTION,NARRATION,AMOUNT,DRCR"
         ' Columns in this list are right-aligned; the rest are left-aligned.
-        colalign = "ROWID,SNO,LINEN,AMOUNT"
+        Dim colalign As String = "ROWID,SNO,LINEN,AMOUNT"
 
         sb.Append("<tr align='center' valign='top'>")
 
@@ -311,9 +304,7 @@ Public Class ADViewLog
         sb.Append("</body>")
         sb.Append("</html>")
 
-        strHTML = sb.ToString()
-
-        Return strHTML
+        Return sb.ToString()
     End Function
 
 End Class
