@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Text
 
 Public Class ADViewLog
-    Private misErrors As VariantType
+    Private misErrors As Integer
     Private mQuery As String
     Private mErrMessage As String
     Private AlowAdd As Boolean
@@ -84,7 +84,7 @@ Public Class ADViewLog
 
         mdatefm = datefm.Value
         mdateto = dateto.Value
-        misErrors = VariantType.Empty
+        misErrors = 0
         If misErrors > 0 Then
             Exit Sub
         End If
@@ -260,7 +260,7 @@ Public Class ADViewLog
         sb.Append("<p class='ex1'>")
         sb.Append("<table width='100%' align='center' border='1px' cellpadding='5' cellspacing='0' ")
         sb.Append("style='border: solid 1px Silver; font-size: x-small;'>")
-        Rem collist can be modifed for hide nit show of the dbfields
+        Rem collist can be modified to hide or show the db fields
         ' A column appears only if its upper-cased name is found in this list. Header and body use
         ' the same test, so cells stay under their headings.
         Dim collist As String = "ROWID,SNO,DOCDATE,VTYPE,DOCNUMBER,ENTEREDBY,ENTEREDDATE,UPDATEBY,UPDATEDATE,CANCELLEDBY,CANCELLEDDATE,LINEN,CODE,DESCRIPTION,NARRATION,AMOUNT,DRCR"
